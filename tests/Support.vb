@@ -2,8 +2,6 @@ Imports System.IO
 Imports System.Reflection
 Imports Quabetor.Tools
 
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
-
 ''' <summary>
 ''' Each test starts on an empty data folder, the device path that MONO_IOMAP=all maps to
 ''' /My Documents/Expense Organizer, and runs the program's own start on it.
