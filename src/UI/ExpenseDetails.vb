@@ -95,8 +95,9 @@ Public Class ExpenseDetails
         ' category, amounts and status.
         If _mode = Database.TransactionType.Update Then SetUpdateRow()
 
-        ' set to first tab
+        ' set to first tab; it is the first already, so no SelectedIndexChanged sets the date
         TabControl.SelectedIndex = 0
+        SetDate()
 
         ' reset cursor
         Cursor.Current = Cursors.Default
@@ -538,7 +539,8 @@ Public Class ExpenseDetails
             ' SetDays from running between the two assignments with a mismatched month and year,
             ' and it runs once afterwards.
             dateinitializing = True
-            Me.cbMonth.SelectedValue = Me.currentDateTime.Month
+            ' The id column of the months table holds Singles, which an Integer does not equal.
+            Me.cbMonth.SelectedValue = CSng(Me.currentDateTime.Month)
             Me.cbYear.Text = currentDateTime.Year.ToString
             dateinitializing = False
             SetDays()
