@@ -802,7 +802,7 @@ Public Class ExpenseDetails
                     newRow.Item("additionalInfo") = currentAddlInfo.ToString
                     newRow.Item("status") = CStr(cbStatus.SelectedValue).ToString
                     ' Ad the row
-                    If Not objExpense.Add(currentDateTime.ToUniversalTime, newRow) Then
+                    If Not objExpense.Add(currentDateTime, newRow) Then
                         MsgBox(Resources.ResourceString("E005"))
                     End If
                 End If
