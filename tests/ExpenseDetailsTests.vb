@@ -65,12 +65,16 @@ Public Class ExpenseDetailsTests
     Public Sub AnEditedExpenseChangesThatRowAlone()
         ListTests.AddExpense(Date.Today, "Food", "3.00")
         ListTests.AddExpense(Date.Today, "Taxi", "9.00")
+        ListTests.AddExpense(New Date(2005, 3, 14), "Hotel", "80.00")
         Dim list As New ListExpenses
         list.Show()
         list.dgExpenses.CurrentRowIndex = 0
         Answering(AddressOf list.mnuEdit.PerformClick,
             Sub(f)
                 Dim screen As ExpenseDetails = CType(f, ExpenseDetails)
+                screen.cbYear.SelectedItem = 2005
+                screen.cbMonth.SelectedIndex = 2
+                Tap(screen.TabDate.Controls.OfType(Of CtrlDayButton)()(20))
                 screen.TabControl.SelectedIndex = 2
                 Keys(screen, "Clear", "7")
                 screen.TabControl.SelectedIndex = 4
@@ -81,6 +85,8 @@ Public Class ExpenseDetailsTests
         Assert.Contains("<amount>9.00</amount>", MonthFile())
         Assert.DoesNotContain("<amount>3.00</amount>", MonthFile())
         Assert.Equal(3, Expense.ExpenseCountPerMonth(Date.Today))
+        Assert.Contains("<dueDate>20050319</dueDate>", MonthFile())
+        Assert.Contains("Hotel", FileText("data\200503.xml"))
 
         list.dgExpenses.CurrentRowIndex = 0
         Answering(AddressOf list.mnuEdit.PerformClick,

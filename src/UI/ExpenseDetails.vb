@@ -65,6 +65,8 @@ Public Class ExpenseDetails
 
     End Sub
     Private currentDateTime As DateTime = DateTime.Now
+    ''' <summary>In Update mode, the date the row was read with: its month file holds the row.</summary>
+    Private rowDateTime As DateTime
     Private currentCategory As String = ""
     Private currentPayee As String = ""
     Private currentAddlInfo As String = ""
@@ -161,6 +163,7 @@ Public Class ExpenseDetails
                             Mid(_expenseRow("dueDate").ToString, 1, 4), _
                             Mid(_expenseRow("dueDate").ToString, 5, 2), _
                             Mid(_expenseRow("dueDate").ToString, 7, 2))
+        rowDateTime = currentDateTime
         CtrlCategoryButton.SelectedId = _expenseRow("category").ToString
         currentCategory = _expenseRow("category").ToString
         currentPayee = _expenseRow("payee").ToString
@@ -819,8 +822,8 @@ Public Class ExpenseDetails
                 ExpenseRow.Item("additionalInfo") = currentAddlInfo.ToString
                 ExpenseRow.Item("status") = CStr(cbStatus.SelectedValue).ToString
                 ' Update mode needs Expenses and ExpenseRow set by the caller before the form is
-                ' shown.
-                If Not _expenses.Change(currentDateTime, ExpenseRow) Then
+                ' shown. Expenses is written back to the month file it was read from.
+                If Not _expenses.Change(rowDateTime, ExpenseRow) Then
                     MsgBox(Resources.ResourceString("E005"))
                 End If
             Else
