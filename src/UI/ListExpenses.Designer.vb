@@ -141,6 +141,7 @@ Partial Class ListExpenses
         'dgExpenses
         '
         Me.dgExpenses.HeaderBackColor = System.Drawing.Color.LightSalmon
+        Me.dgExpenses.ReadOnly = True
         Me.dgExpenses.Location = New System.Drawing.Point(0, 22)
         Me.dgExpenses.Size = New System.Drawing.Size(240, 246)
         Me.dgExpenses.TableStyles.Add(Me.DataGridTableStyle1)
@@ -160,7 +161,7 @@ Partial Class ListExpenses
         Me.DataGridTextBoxDate.HeaderText = "Date"
         Me.DataGridTextBoxDate.MappingName = "dueDate"
         Me.DataGridTextBoxDate.NullText = ""
-        Me.DataGridTextBoxDate.Width = 56
+        Me.DataGridTextBoxDate.Width = 64
         '
         'DataGridTextBoxCategory
         '
