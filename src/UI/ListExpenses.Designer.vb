@@ -141,7 +141,6 @@ Partial Class ListExpenses
         'dgExpenses
         '
         Me.dgExpenses.HeaderBackColor = System.Drawing.Color.LightSalmon
-        Me.dgExpenses.ReadOnly = True
         Me.dgExpenses.Location = New System.Drawing.Point(0, 22)
         Me.dgExpenses.Size = New System.Drawing.Size(240, 246)
         Me.dgExpenses.TableStyles.Add(Me.DataGridTableStyle1)

@@ -59,7 +59,6 @@ Partial Class MgtPayees
         'dgPayees
         '
         Me.dgPayees.HeaderBackColor = System.Drawing.Color.LightSalmon
-        Me.dgPayees.ReadOnly = True
         Me.dgPayees.Location = New System.Drawing.Point(0, 112)
         Me.dgPayees.Size = New System.Drawing.Size(240, 156)
         Me.dgPayees.TableStyles.Add(Me.DataGridTableStyle1)
