@@ -81,8 +81,14 @@ Public Class ReportCatOverview
         databases2 = Database.GetAllDatabases()
         ' Each combo gets its own list so the two do not share one binding position, which would
         ' make picking a month in one move the other.
+        ' Binding selects the first month and its handler stores it, so the months the caller
+        ' set are kept aside and selected afterwards.
+        Dim fromMonth As String = _fromMonth
+        Dim toMonth As String = _toMonth
         Me.cbFromMonth.DataSource = databases
         Me.cbToMonth.DataSource = databases2
+        Me.cbFromMonth.SelectedItem = fromMonth
+        Me.cbToMonth.SelectedItem = toMonth
 
         ' Set the categories
         Dim categoryObject As New Category()
