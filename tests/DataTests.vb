@@ -38,29 +38,16 @@ Public Class ExpenseTests
 
     Private ReadOnly _march As New Date(2005, 3, 1)
 
-    Private Function AddRow(ByVal expense As Expense, ByVal category As String, ByVal amount As String) As Boolean
-        expense.ReadExpenses(_march)
-        Dim row As DataRow = expense.Expenses.NewRow()
-        row("id") = "anonymous_" & category
-        row("dueDate") = "20050314"
-        row("type") = "1"
-        row("category") = category
-        row("payee") = "Shop"
-        row("amount") = amount
-        row("status") = "2"
-        Return expense.Add(_march, row)
-    End Function
-
     <Fact>
     Public Sub ViewLeavesOutTheSeedRowAndTakesAQuoteInTheFilter()
         Dim expense As New Expense
-        AddRow(expense, "Bob's", "12.50")
-        AddRow(expense, "Food", "3.00")
+        AddExpense(_march, "Bob's", "12.50")
+        AddExpense(_march, "Food", "3.00")
         Dim all As DataView = expense.ExpensesView(_march, "amountVis", "all", "")
         Assert.Equal(2, all.Count)
         Assert.Equal("Food", all(0)("category"))
-        Assert.Equal("Business", all(0)("typeVis"))
-        Assert.Equal("Pending", all(0)("statusVis"))
+        Assert.Equal("Private", all(0)("typeVis"))
+        Assert.Equal("Closed", all(0)("statusVis"))
         Dim quoted As DataView = expense.ExpensesView(_march, "dueDate", "category", "Bob's")
         Assert.Equal(1, quoted.Count)
         Assert.Equal(12.5, CDbl(quoted(0)("amountVis")))
@@ -68,15 +55,14 @@ Public Class ExpenseTests
 
     <Fact>
     Public Sub ReadingFailsOnAnAmountThatIsNoNumber()
-        Dim expense As New Expense
-        AddRow(expense, "Food", "twelve")
-        Assert.False(expense.ReadExpenses(_march))
+        AddExpense(_march, "Food", "twelve")
+        Assert.False(New Expense().ReadExpenses(_march))
     End Sub
 
     <Fact>
     Public Sub AddChangeAndRemoveWriteTheMonthFile()
         Dim expense As New Expense
-        Assert.True(AddRow(expense, "Food", "3.00"))
+        Assert.True(AddExpense(_march, "Food", "3.00"))
         Assert.Equal(2, Expense.ExpenseCountPerMonth(_march))
 
         Dim row As DataRow = expense.ExpensesView(_march, "dueDate", "all", "")(0).Row

@@ -7,8 +7,8 @@ Public Class ExpenseDetailsTests
     Inherits DataTest
 
     Public Sub New()
-        ListTests.AddCategory("Food", "Shop")
-        ListTests.AddCategory("Taxi", "Cab Co")
+        AddCategory("Food", "Shop")
+        AddCategory("Taxi", "Cab Co")
     End Sub
 
     Private Shared Function MonthFile() As String
@@ -63,9 +63,9 @@ Public Class ExpenseDetailsTests
 
     <Fact>
     Public Sub AnEditedExpenseChangesThatRowAlone()
-        ListTests.AddExpense(Date.Today, "Food", "3.00")
-        ListTests.AddExpense(Date.Today, "Taxi", "9.00")
-        ListTests.AddExpense(New Date(2005, 3, 14), "Hotel", "80.00")
+        AddExpense(Date.Today, "Food", "3.00")
+        AddExpense(Date.Today, "Taxi", "9.00")
+        AddExpense(New Date(2005, 3, 14), "Hotel", "80.00")
         Dim list As New ListExpenses
         list.Show()
         list.dgExpenses.CurrentRowIndex = 0

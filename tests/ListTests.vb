@@ -16,11 +16,7 @@ Public Class StartTests
         Assert.True(Directory.Exists(Database.DataFolderPath("data")))
         Assert.True(File.Exists(Database.DBPayeePath))
         Assert.Contains("<user>anonymous</user>", FileText("lookup\config.xml"))
-        Dim category As New Category
-        category.ReadCategories()
-        Dim row As DataRow = category.Categories.NewRow()
-        row("name") = "Food"
-        category.Add(row)
+        AddCategory("Food", "")
         Configuration.UserName = "ann"
         Configuration.WriteSettings()
 
@@ -33,31 +29,6 @@ End Class
 
 Public Class ListTests
     Inherits DataTest
-
-    Friend Shared Sub AddExpense(ByVal day As Date, ByVal category As String, ByVal amount As String)
-        Dim expense As New Expense
-        expense.ReadExpenses(day)
-        Dim row As DataRow = expense.Expenses.NewRow()
-        row("id") = "anonymous_" & category
-        row("dueDate") = day.ToString("yyyyMMdd")
-        row("type") = "0"
-        row("category") = category
-        row("payee") = "Shop"
-        row("amount") = amount
-        row("currency") = "$"
-        row("foreign_amount") = "0.00"
-        row("status") = "1"
-        expense.Add(day, row)
-    End Sub
-
-    Friend Shared Sub AddCategory(ByVal name As String, ByVal payee As String)
-        Dim category As New Category
-        category.ReadCategories()
-        Dim row As DataRow = category.Categories.NewRow()
-        row("name") = name
-        row("payee") = payee
-        category.Add(row)
-    End Sub
 
     <Fact>
     Public Sub TheListShowsAMonthAndDeletesATappedRow()

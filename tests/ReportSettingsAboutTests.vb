@@ -7,11 +7,11 @@ Public Class ReportTests
     Inherits DataTest
 
     Public Sub New()
-        ListTests.AddCategory("Food", "Shop")
-        ListTests.AddCategory("Books", "")
-        ListTests.AddExpense(New Date(2005, 3, 14), "Food", "80.00")
-        ListTests.AddExpense(New Date(2005, 4, 2), "Food", "40.00")
-        ListTests.AddExpense(New Date(2005, 4, 5), "Taxi", "9.00")
+        AddCategory("Food", "Shop")
+        AddCategory("Books", "")
+        AddExpense(New Date(2005, 3, 14), "Food", "80.00")
+        AddExpense(New Date(2005, 4, 2), "Food", "40.00")
+        AddExpense(New Date(2005, 4, 5), "Taxi", "9.00")
     End Sub
 
     <Fact>

@@ -1,5 +1,6 @@
 Imports System.IO
 Imports System.Reflection
+Imports Quabetor.Classes
 Imports Quabetor.Tools
 
 ''' <summary>
@@ -18,6 +19,32 @@ Public MustInherit Class DataTest
     Protected Shared Function FileText(ByVal name As String) As String
         Return File.ReadAllText(Path.GetDirectoryName(Database.DataFolderPath("data")) & "\" & name)
     End Function
+
+    ''' <summary>An expense of a day, saved as ExpenseDetails saves one: Private, Closed, payee Shop.</summary>
+    Protected Shared Function AddExpense(ByVal day As Date, ByVal category As String, ByVal amount As String) As Boolean
+        Dim expense As New Expense
+        expense.ReadExpenses(day)
+        Dim row As DataRow = expense.Expenses.NewRow()
+        row("id") = "anonymous_" & category
+        row("dueDate") = day.ToString("yyyyMMdd")
+        row("type") = "0"
+        row("category") = category
+        row("payee") = "Shop"
+        row("amount") = amount
+        row("currency") = "$"
+        row("foreign_amount") = "0.00"
+        row("status") = "1"
+        Return expense.Add(day, row)
+    End Function
+
+    Protected Shared Sub AddCategory(ByVal name As String, ByVal payee As String)
+        Dim category As New Category
+        category.ReadCategories()
+        Dim row As DataRow = category.Categories.NewRow()
+        row("name") = name
+        row("payee") = payee
+        category.Add(row)
+    End Sub
 
 End Class
 
