@@ -83,12 +83,12 @@ Public Class ReportCatOverview
         ' make picking a month in one move the other.
         ' Binding selects the first month and its handler stores it, so the months the caller
         ' set are kept aside and selected afterwards.
-        Dim fromMonth As String = _fromMonth
-        Dim toMonth As String = _toMonth
+        Dim chosenFrom As String = _fromMonth
+        Dim chosenTo As String = _toMonth
         Me.cbFromMonth.DataSource = databases
         Me.cbToMonth.DataSource = databases2
-        Me.cbFromMonth.SelectedItem = fromMonth
-        Me.cbToMonth.SelectedItem = toMonth
+        Me.cbFromMonth.SelectedItem = chosenFrom
+        Me.cbToMonth.SelectedItem = chosenTo
 
         ' Set the categories
         Dim categoryObject As New Category()
