@@ -60,7 +60,7 @@ Partial Class MgtCategories
         'cmdAdd
         '
         Me.cmdAdd.Location = New System.Drawing.Point(160, 40)
-        Me.cmdAdd.Size = New System.Drawing.Size(64, 20)
+        Me.cmdAdd.Size = New System.Drawing.Size(64, 22)
         Me.cmdAdd.Text = "Add"
         '
         'dgCategories

@@ -53,7 +53,7 @@ Partial Class MgtPayees
         'cmdAdd
         '
         Me.cmdAdd.Location = New System.Drawing.Point(160, 40)
-        Me.cmdAdd.Size = New System.Drawing.Size(64, 20)
+        Me.cmdAdd.Size = New System.Drawing.Size(64, 22)
         Me.cmdAdd.Text = "Save"
         '
         'dgPayees
