@@ -1,3 +1,4 @@
+Imports System.Reflection
 Imports Quabetor.Classes
 Imports Quabetor.Controls
 Imports Quabetor.Tools
@@ -38,6 +39,22 @@ Public Class ReportTests
         report.cbRatio.SelectedItem = "20"
         Assert.Equal(20, graph.PixelAmountRatio)
         Assert.Equal(New Point(87, 180), graph.GraphData(0).coord)
+
+        ' The first scale line, 10 pixels above the axis at 220, is labelled one step: 20.
+        Dim drawn As New Bitmap(graph.Width, graph.Height)
+        Dim expected As New Bitmap(graph.Width, graph.Height)
+        Using g As Graphics = Graphics.FromImage(drawn)
+            GetType(Control).GetMethod("OnPaint", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(graph, New Object() {New PaintEventArgs(g, graph.ClientRectangle)})
+        End Using
+        Using g As Graphics = Graphics.FromImage(expected), font As New Font("Tahoma", 5.0!)
+            g.Clear(Color.Beige)
+            g.DrawString("20", font, Brushes.Black, 17 - g.MeasureString("20", font).Width, 210)
+        End Using
+        For x As Integer = 0 To 14
+            For y As Integer = 211 To 218
+                Assert.Equal(expected.GetPixel(x, y), drawn.GetPixel(x, y))
+            Next
+        Next
         report.Close()
     End Sub
 

@@ -139,7 +139,8 @@ Public Class CtrlGraphCategories
         'Amount Scale
         'Draws Horizonal Scale
         Dim vertLine As Integer = Me.Height - _offSetY - _pixelPerAmountUnit
-        Dim count As Integer = 0
+        ' The first scale line stands one unit above the axis, so it is labelled one step.
+        Dim count As Integer = 1
         ' _pixelPerAmountUnit must be above 0, or vertLine never falls and this loop never ends.
         Do While (vertLine > OffsetY)
             gr.DrawLine(New Pen(Color.Black), _offSetX - 5, vertLine, _offSetX, vertLine)
@@ -150,8 +151,7 @@ Public Class CtrlGraphCategories
             count = count + 1
             vertLine = vertLine - _pixelPerAmountUnit
         Loop
-        ' After the loop vertLine sits at or just above the top offset. In the example above, this
-        ' label is 750 at y 20.
+        ' After the loop vertLine sits at or just above the top offset, count steps above the axis.
         Dim lastLabel As String = (count * _pixelAmountRatio).ToString()
         Dim lastLabelSize As SizeF = gr.MeasureString(lastLabel, _labelFont)
         gr.DrawString(lastLabel, _labelFont, New SolidBrush(Color.Black), _offSetX - lastLabelSize.Width - 3, vertLine)
