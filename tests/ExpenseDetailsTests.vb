@@ -36,6 +36,10 @@ Public Class ExpenseDetailsTests
                 Category(screen, "Taxi")
                 Keys(screen, "1", "2", ".", "5")
                 screen.rbForeign.Checked = True
+                ' Back to local and to foreign again: the picker opens on its blank item this time.
+                screen.rbLocal.Focus()
+                screen.rbLocal.Checked = True
+                screen.rbForeign.Checked = True
                 screen.cbForeignCurrency.SelectedIndex = 1
                 Keys(screen, "8")
                 screen.rbLocal.Checked = True
@@ -100,7 +104,7 @@ Public Class ExpenseDetailsTests
     End Sub
 
     <Fact>
-    Public Sub NoCategoryKeepsTheScreenOpenAndCancelWritesNothing()
+    Public Sub NoCategoryOrAFailedWriteKeepsTheScreenOpenAndCancelWritesNothing()
         Dim list As New ListExpenses
         list.Show()
         Dim statusText As String = ""
@@ -118,6 +122,18 @@ Public Class ExpenseDetailsTests
         Assert.Single(opened)
         Assert.Equal(Resources.ResourceString("E003"), statusText)
         Assert.Equal(1, Expense.ExpenseCountPerMonth(Date.Today))
+
+        ' The month file can't be written without its folder: a message, and the screen stays open.
+        Dim details As New ExpenseDetails
+        details.Show()
+        details.TabControl.SelectedIndex = 1
+        Category(details, "Food")
+        details.TabControl.SelectedIndex = 3
+        Tap(details.TabInfo.Controls.OfType(Of CtrlTypeButton)().First())
+        IO.Directory.Delete(Database.DataFolderPath("data"), True)
+        Assert.Single(Answering(Sub() Tap(details.pbSummarySave)))
+        Assert.True(details.Visible)
+        details.mnuCancel.PerformClick()
     End Sub
 
     <Fact>
@@ -131,6 +147,19 @@ Public Class ExpenseDetailsTests
         Keys(screen, "Undo", "Undo", "9")
         Assert.Equal("1.9", screen.lblAmountValue.Text)
         screen.mnuCancel.PerformClick()
+
+        ' Where the decimal mark is a comma, the keypad sends a comma and keeps the same rules.
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            screen = New ExpenseDetails
+            screen.Show()
+            Keys(screen, "1", ",", "2", ",", "3", "4")
+            Assert.Equal("1,23", screen.lblAmountValue.Text)
+            screen.mnuCancel.PerformClick()
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
     End Sub
 
     <Fact>
@@ -141,8 +170,12 @@ Public Class ExpenseDetailsTests
         Dim first As New Date(Date.Today.Year, Date.Today.Month, 1)
         Assert.Equal(first.AddDays(-first.DayOfWeek), days(0).Value)
         Assert.Equal(Date.Today.Year.ToString(), screen.cbYear.Text)
+        Assert.Equal(Date.Today.Year, screen.cbYear.SelectedItem)
 
         screen.cbYear.SelectedItem = 2005
+        ' July 2005 starts on a Friday: its last days need a sixth week.
+        screen.cbMonth.SelectedIndex = 6
+        Assert.Equal(New Date(2005, 8, 6), days.Last().Value)
         screen.cbMonth.SelectedIndex = 1
         Assert.Equal(New Date(2005, 1, 30), days(0).Value)
         Tap(days(10))

@@ -138,10 +138,10 @@ Public Class ExpenseDetails
 
 
     ''' <summary>
-    ''' The flag is True only after Cancel or a currency-combo reset. Otherwise the entry is saved,
-    ''' and a False result cancels the close so the user can correct the fields shown in the status
-    ''' bar. The flag is cleared on every pass, so one skipped save does not carry over to the next
-    ''' close attempt.
+    ''' The flag is True only after Cancel. Otherwise the entry is saved, and a False result cancels
+    ''' the close so the user can correct the fields shown in the status bar, or try again after a
+    ''' failed write. The flag is cleared on every pass, so one skipped save does not carry over to
+    ''' the next close attempt.
     ''' </summary>
     Private Sub ExpenseDetails_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         If Not ignore Then
@@ -447,6 +447,7 @@ Public Class ExpenseDetails
 
     Public Sub NumberPadSelected(ByVal id As String)
         Dim lblvalue As Label
+        Dim separator As String = Globalization.CultureInfo.CurrentCulture.NumberFormat.CurrencyDecimalSeparator
         ' The radio buttons choose which label the keypad writes into. Local is the default.
         If rbLocal.Checked Then
             lblvalue = lblAmountValue
@@ -466,11 +467,11 @@ Public Class ExpenseDetails
         ElseIf id = "Next" Then
             TabControl.SelectedIndex = 3
             Application.DoEvents()
-        ElseIf Not (id = ".") Or ((id = ".") And (lblvalue.Text.IndexOf(".") < 0)) Then
-            Dim pos As Integer = lblvalue.Text.IndexOf(".")
-            ' This allows at most two digits after the dot. For "12.34", pos = 2 and 5 - 2 = 3, so
-            ' a further digit is dropped.
-            If (pos > 0) AndAlso (Len(lblvalue.Text) - pos) >= 3 Then Exit Sub
+        ElseIf Not (id = separator) Or ((id = separator) And (lblvalue.Text.IndexOf(separator) < 0)) Then
+            Dim pos As Integer = lblvalue.Text.IndexOf(separator)
+            ' This allows at most two digits after the separator, the key the keypad sends. For
+            ' "12.34", pos = 2 and 5 - 2 = 3, so a further digit is dropped.
+            If (pos >= 0) AndAlso (Len(lblvalue.Text) - pos) >= 3 Then Exit Sub
             lblvalue.Text += id
         End If
 
@@ -487,7 +488,7 @@ Public Class ExpenseDetails
         Dim rowNb As Integer = 7
         Dim colStart As Integer = 1
         Dim colNb As Integer = 35
-        Dim colHeigth As Integer = 39
+        Dim colHeigth As Integer = 31
 
         Dim table As New DataTable("months")
 
@@ -511,14 +512,14 @@ Public Class ExpenseDetails
         'Set the value for each row 
         cbMonth.ValueMember = "id"
 
-        ' Create fixed years
-        For i = 1970 To 2020
+        ' Create fixed years, up to fifteen years past the current one
+        For i = 1970 To DateTime.Now.Year + 15
             cbYear.Items.Add(i)
         Next
 
         ' Create days
-        For i = 1 To 35
-            ' Day cells overlap their neighbours by 1 px, stepping 34 px across and 38 px down,
+        For i = 1 To 42
+            ' Day cells overlap their neighbours by 1 px, stepping 34 px across and 30 px down,
             ' seven per row.
             arrDayControls(i - 1) = New CtrlDayButton(i.ToString, "")
             arrDayControls(i - 1).Size = New System.Drawing.Size(colNb, colHeigth)
@@ -555,9 +556,9 @@ Public Class ExpenseDetails
 #Region "Days "
 
     ''' <summary>
-    ''' VB array bounds are upper indices, so this holds 36 slots. Only 0 to 34 are filled and read.
+    ''' VB array bounds are upper indices, so this holds 42 slots, six weeks.
     ''' </summary>
-    Private arrDayControls(35) As CtrlDayButton
+    Private arrDayControls(41) As CtrlDayButton
 
     Public Sub SetDays()
 
@@ -573,9 +574,9 @@ Public Class ExpenseDetails
         Dim subtractTime As System.TimeSpan = New System.TimeSpan(CInt(startDate.DayOfWeek), 0, 0, 0)
         endDate = startDate.Subtract(subtractTime)
 
-        ' 35 cells give five weeks. Cells outside the chosen month are greyed but still
-        ' selectable.
-        For x As Integer = 0 To 34
+        ' 42 cells give six weeks, enough for a month that starts late in the week. Cells outside
+        ' the chosen month are greyed but still selectable.
+        For x As Integer = 0 To 41
 
             Dim dt As Date = endDate.AddDays(x)
             arrDayControls(x).Name = dt.Day.ToString
@@ -604,11 +605,11 @@ Public Class ExpenseDetails
     End Sub
 
     ''' <summary>
-    ''' id is read as the 1-based cell position, from 1 to 35, not as the day of the month. The date
+    ''' id is read as the 1-based cell position, from 1 to 42, not as the day of the month. The date
     ''' itself comes from the cell's Value.
     ''' </summary>
     Public Sub CalendarDaySelected(ByVal id As String)
-        For i As Integer = 0 To 34
+        For i As Integer = 0 To 41
             If CInt(id) - 1 = i Then
                 If Not arrDayControls(i).Selected Then
                     arrDayControls(i).Selected = True
@@ -782,6 +783,7 @@ Public Class ExpenseDetails
     ''' note into currentAddlInfo before the row is built.
     ''' </summary>
     Private Function Save() As Boolean
+        Dim saved As Boolean = False
         Cursor.Current = Cursors.WaitCursor
         Me.Focus()
         If CheckMandatoryFields() Then
@@ -805,10 +807,9 @@ Public Class ExpenseDetails
                     newRow.Item("additionalInfo") = currentAddlInfo.ToString
                     newRow.Item("status") = CStr(cbStatus.SelectedValue).ToString
                     ' Ad the row
-                    If Not objExpense.Add(currentDateTime, newRow) Then
-                        MsgBox(Resources.ResourceString("E005"))
-                    End If
+                    saved = objExpense.Add(currentDateTime, newRow)
                 End If
+                If Not saved Then MsgBox(Resources.ResourceString("E005"))
             ElseIf Mode = Database.TransactionType.Update Then
                 ExpenseRow.Item("updatedDate") = System.DateTime.Now.ToString
                 ExpenseRow.Item("dueDate") = currentDateTime.ToString("yyyyMMdd")
@@ -823,9 +824,8 @@ Public Class ExpenseDetails
                 ExpenseRow.Item("status") = CStr(cbStatus.SelectedValue).ToString
                 ' Update mode needs Expenses and ExpenseRow set by the caller before the form is
                 ' shown. Expenses is written back to the month file it was read from.
-                If Not _expenses.Change(rowDateTime, ExpenseRow) Then
-                    MsgBox(Resources.ResourceString("E005"))
-                End If
+                saved = _expenses.Change(rowDateTime, ExpenseRow)
+                If Not saved Then MsgBox(Resources.ResourceString("E005"))
             Else
                 ' A mode other than Insert or Update returns False, so Closing keeps the form
                 ' open.
@@ -836,7 +836,7 @@ Public Class ExpenseDetails
             Return False
         End If
         Cursor.Current = Cursors.Default
-        Return True
+        Return saved
     End Function
 
     ''' <summary>
@@ -880,11 +880,13 @@ Public Class ExpenseDetails
     ''' <summary>
     ''' Resetting to the blank item raises SelectedIndexChanged. The flag stops that handler from
     ''' copying the blank into lblForeignCurr and hiding the combo. The same flag also tells Closing
-    ''' to skip saving until it is cleared.
+    ''' to skip saving, so it is cleared here too: the blank may be selected already, and then no
+    ''' SelectedIndexChanged comes to clear it.
     ''' </summary>
     Private Sub cbForeignCurrency_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbForeignCurrency.GotFocus
         ignore = True
         cbForeignCurrency.SelectedIndex = 0
+        ignore = False
     End Sub
 
     Private Sub cbForeignCurrency_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbForeignCurrency.LostFocus
