@@ -84,12 +84,12 @@ Public Class CtrlCategoryButton
         ' Selection inverts the scheme: a light fill with dark text when selected, and a dark fill
         ' with light text otherwise.
         If _selected = True Then
-            gr.FillRectangle(New SolidBrush(Color.LightGreen), 0, 0, Me.Width, Me.Height)
-            gr.DrawRectangle(New Pen(Color.DarkGreen), 0, 0, Me.Width - 1, Me.Height - 1)
+            gr.FillRectangle(Brushes.LightGreen, 0, 0, Me.Width, Me.Height)
+            gr.DrawRectangle(Pens.DarkGreen, 0, 0, Me.Width - 1, Me.Height - 1)
             fontColor = Color.DarkGreen
         Else
-            gr.FillRectangle(New SolidBrush(Color.DarkGreen), 0, 0, Me.Width, Me.Height)
-            gr.DrawRectangle(New Pen(Color.Black), 0, 0, Me.Width - 1, Me.Height - 1)
+            gr.FillRectangle(Brushes.DarkGreen, 0, 0, Me.Width, Me.Height)
+            gr.DrawRectangle(Pens.Black, 0, 0, Me.Width - 1, Me.Height - 1)
             fontColor = Color.LightGreen
         End If
 
@@ -97,7 +97,9 @@ Public Class CtrlCategoryButton
         Dim szText As SizeF = gr.MeasureString(_name, Me.Font)
         ' Centres the text. For example, a width of 80 and a text width of 30 give x = 40 - 15 =
         ' 25. Text wider than the button gets a negative x and is clipped on both sides.
-        gr.DrawString(_name, Me.Font, New SolidBrush(fontColor), CInt(Me.Width / 2 - szText.Width / 2), CInt(Me.Height / 2 - szText.Height / 2))
+        Using fontBrush As New SolidBrush(fontColor)
+            gr.DrawString(_name, Me.Font, fontBrush, CInt(Me.Width / 2 - szText.Width / 2), CInt(Me.Height / 2 - szText.Height / 2))
+        End Using
         e.Graphics.DrawImage(buffer, 0, 0)
 
         gr.Dispose()

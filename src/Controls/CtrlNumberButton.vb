@@ -119,6 +119,7 @@ Namespace Controls
             Me.Left = Me.Left + 2
 
             _colorBackground = _colorBackgroundSelected
+            Invalidate()
         End Sub
 
         Private Sub CtrlNumberButton_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseUp
@@ -126,6 +127,7 @@ Namespace Controls
             Me.Left = Me.Left - 2
 
             _colorBackground = Me.BackColor
+            Invalidate()
 
             ' Raised on every MouseUp, even when the pointer has left the button.
             RaiseEvent ItemClicked(ID)

@@ -83,12 +83,12 @@ Public Class CtrlTypeButton
         ' Selected buttons get a light green fill with dark green text. Unselected ones get a dark
         ' green fill with light blue text.
         If _selected = True Then
-            gr.FillRectangle(New SolidBrush(Color.LightGreen), 0, 0, Me.Width, Me.Height)
-            gr.DrawRectangle(New Pen(Color.DarkGreen), 0, 0, Me.Width - 1, Me.Height - 1)
+            gr.FillRectangle(Brushes.LightGreen, 0, 0, Me.Width, Me.Height)
+            gr.DrawRectangle(Pens.DarkGreen, 0, 0, Me.Width - 1, Me.Height - 1)
             fontColor = Color.DarkGreen
         Else
-            gr.FillRectangle(New SolidBrush(Color.DarkGreen), 0, 0, Me.Width, Me.Height)
-            gr.DrawRectangle(New Pen(Color.Black), 0, 0, Me.Width - 1, Me.Height - 1)
+            gr.FillRectangle(Brushes.DarkGreen, 0, 0, Me.Width, Me.Height)
+            gr.DrawRectangle(Pens.Black, 0, 0, Me.Width - 1, Me.Height - 1)
             fontColor = Color.LightBlue
         End If
 
@@ -96,7 +96,9 @@ Public Class CtrlTypeButton
         Dim szText As SizeF = gr.MeasureString(_name, Me.Font)
         ' Centres the text in the button. For example, a height of 20 and a text height of 12 give
         ' y = 10 - 6 = 4.
-        gr.DrawString(_name, Me.Font, New SolidBrush(fontColor), CInt(Me.Width / 2 - szText.Width / 2), CInt(Me.Height / 2 - szText.Height / 2))
+        Using fontBrush As New SolidBrush(fontColor)
+            gr.DrawString(_name, Me.Font, fontBrush, CInt(Me.Width / 2 - szText.Width / 2), CInt(Me.Height / 2 - szText.Height / 2))
+        End Using
         e.Graphics.DrawImage(buffer, 0, 0)
 
         gr.Dispose()

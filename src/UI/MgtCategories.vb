@@ -79,7 +79,8 @@ Public Class MgtCategories
 
                 ' The duplicate check walks every table row, including the hidden default
                 ' category, so that name can never be entered. In edit mode a matching name passes
-                ' only when it equals the row's own stored name, so saving without renaming works.
+                ' only when it equals the row's own stored name, both trimmed, so saving without
+                ' renaming works.
                 If _insert Then
 
                     If Trim(_categories.Categories.Rows(i)("name").ToString()) = Trim(txtCat.Text) Then
@@ -92,7 +93,7 @@ Public Class MgtCategories
 
                     'In edit mode...
                     If Trim(_categories.Categories.Rows(i)("name").ToString()) = Trim(txtCat.Text) And _
-                        _updateRow("name").ToString() <> Trim(txtCat.Text) Then
+                        Trim(_updateRow("name").ToString()) <> Trim(txtCat.Text) Then
                         Cursor.Current = Cursors.Default
                         MsgBox(Tools.Resources.ResourceString("I002"), MsgBoxStyle.OKOnly Or MsgBoxStyle.Critical, Tools.Resources.ResourceString("MaintainCategories"))
                         Exit Sub

@@ -108,7 +108,7 @@ Partial Public Class Settings
 
     Private Sub txtName_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtName.GotFocus
         Try
-            txtUsername.SelectAll()
+            txtName.SelectAll()
             InputPanel.Enabled = True
         Catch ex As Exception
 
