@@ -18,7 +18,7 @@ Public Class CtrlCategoryButton
     ''' One selected ID shared across all category buttons. Selected on each instance is kept
     ''' separately and is not synced with it.
     ''' </summary>
-    Private Shared _selectedIndex As String = ""
+    Private Shared _selectedId As String = ""
 
     Public Property ID() As String
         Get
@@ -59,10 +59,10 @@ Public Class CtrlCategoryButton
 
     Public Shared Property SelectedId() As String
         Get
-            Return _selectedIndex
+            Return _selectedId
         End Get
         Set(ByVal Value As String)
-            _selectedIndex = Value
+            _selectedId = Value
         End Set
     End Property
 
@@ -116,12 +116,12 @@ Public Class CtrlCategoryButton
     ''' <summary>
     ''' Shifts 2 pixels right and down while held. MouseUp undoes exactly this offset.
     ''' </summary>
-    Private Sub CtrlClickButton_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDown
+    Private Sub CtrlCategoryButton_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDown
         Me.Top += 2
         Me.Left += 2
     End Sub
 
-    Private Sub CtrlClickButton_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseUp
+    Private Sub CtrlCategoryButton_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseUp
         Me.Top -= 2
         Me.Left -= 2
         ' Fires on any mouse up, wherever the pointer is at that moment.

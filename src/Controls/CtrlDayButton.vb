@@ -18,7 +18,7 @@ Public Class CtrlDayButton
     ''' <summary>
     ''' Shared by every day button, so the whole class holds one selected ID, not one per instance.
     ''' </summary>
-    Private Shared _selectedIndex As String = ""
+    Private Shared _selectedId As String = ""
 
     Public Property ID() As String
         Get
@@ -72,10 +72,10 @@ Public Class CtrlDayButton
 
     Public Shared Property SelectedId() As String
         Get
-            Return _selectedIndex
+            Return _selectedId
         End Get
         Set(ByVal Value As String)
-            _selectedIndex = Value
+            _selectedId = Value
         End Set
     End Property
 
@@ -107,7 +107,6 @@ Public Class CtrlDayButton
             gr.DrawRectangle(New Pen(Color.Red), 1, 1, Me.Width - 3, Me.Height - 3)
         End If
 
-        Dim szText As SizeF = gr.MeasureString(_name, Me.Font)
         gr.DrawString(_name, Me.Font, New SolidBrush(Color.Black), 5, 0)
         e.Graphics.DrawImage(buffer, 0, 0)
 

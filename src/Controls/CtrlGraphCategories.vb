@@ -88,7 +88,7 @@ Public Class CtrlGraphCategories
         _labelFont = New Font("Tahoma", 5.0!, FontStyle.Regular)
     End Sub
 
-    Private Sub CtrlNumberButton_Paint(ByVal sender As Object, _
+    Private Sub CtrlGraphCategories_Paint(ByVal sender As Object, _
             ByVal e As System.Windows.Forms.PaintEventArgs) _
             Handles MyBase.Paint
         Dim buffer As New Bitmap(Me.Width, Me.Height)
@@ -114,9 +114,9 @@ Public Class CtrlGraphCategories
         gr.FillPolygon(New SolidBrush(Color.Black), arrowPoint)
 
         'Dipicts the time variance being shown
-        Dim rowText As String = "t"
-        Dim rowSize As SizeF = gr.MeasureString(rowText, Me.Font)
-        gr.DrawString(rowText, Me.Font, New SolidBrush(Color.Black), (Me.Width - _offSetX) + rowSize.Width + 2, Me.Height - OffsetY + 2)
+        Dim timeText As String = "t"
+        Dim timeSize As SizeF = gr.MeasureString(timeText, Me.Font)
+        gr.DrawString(timeText, Me.Font, New SolidBrush(Color.Black), (Me.Width - _offSetX) + timeSize.Width + 2, Me.Height - OffsetY + 2)
 
         'Draw Arrow Top for Vertical Axis
         Dim arrowPoint2 As Point() = New Point(2) {}
@@ -132,9 +132,9 @@ Public Class CtrlGraphCategories
         gr.FillPolygon(New SolidBrush(Color.Black), arrowPoint2)
 
         'Dipicts the Amount Column on Left Side
-        Dim rowText2 As String = "Amt"
-        Dim rowSize2 As SizeF = gr.MeasureString(rowText2, Me.Font)
-        gr.DrawString(rowText2, Me.Font, New SolidBrush(Color.Black), _offSetX - rowSize2.Width - 2, OffsetY - rowSize2.Height - 4)
+        Dim amountText As String = "Amt"
+        Dim amountSize As SizeF = gr.MeasureString(amountText, Me.Font)
+        gr.DrawString(amountText, Me.Font, New SolidBrush(Color.Black), _offSetX - amountSize.Width - 2, OffsetY - amountSize.Height - 4)
 
         'Amount Scale
         'Draws Horizonal Scale
@@ -158,7 +158,7 @@ Public Class CtrlGraphCategories
 
         'Draws Vertical Timeline
         If Not GraphData Is Nothing Then
-            Dim offSetY2 As Integer
+            Dim labelTop As Integer
             For i As Integer = 0 To GraphData.Length - 1
                 gr.DrawLine(New Pen(Color.Black), GraphData(i).coord.X, Me.Height - OffsetY, GraphData(i).coord.X, Me.Height - OffsetY + 5)
                 gr.DrawLine(New Pen(Color.LightGray), GraphData(i).coord.X, Me.Height - OffsetY, GraphData(i).coord.X, OffsetY)
@@ -166,11 +166,11 @@ Public Class CtrlGraphCategories
                 Dim xlabelSize As SizeF = gr.MeasureString(GraphData(i).xLabel, Me._labelFont)
                 ' Even and odd labels go on two rows so neighbouring time labels don't overlap.
                 If (i Mod 2 = 0) Then
-                    offSetY2 = (Me.Height - OffsetY) + (xlabelSize.Height / 2)
+                    labelTop = (Me.Height - OffsetY) + (xlabelSize.Height / 2)
                 Else
-                    offSetY2 = (Me.Height - OffsetY) + (xlabelSize.Height) + 3
+                    labelTop = (Me.Height - OffsetY) + (xlabelSize.Height) + 3
                 End If
-                gr.DrawString(GraphData(i).xLabel, Me._labelFont, New SolidBrush(Color.Black), GraphData(i).coord.X - (xlabelSize.Width / 2), offSetY2)
+                gr.DrawString(GraphData(i).xLabel, Me._labelFont, New SolidBrush(Color.Black), GraphData(i).coord.X - (xlabelSize.Width / 2), labelTop)
 
                 'Draw x points
                 gr.FillRectangle(New SolidBrush(_colorCoords), GraphData(i).coord.X - 2, GraphData(i).coord.Y - 2, 4, 4)

@@ -17,7 +17,7 @@ Public Class CtrlTypeButton
     ''' <summary>
     ''' Shared by all type buttons, so only one selected ID exists for the class.
     ''' </summary>
-    Private Shared _selectedIndex As String = ""
+    Private Shared _selectedId As String = ""
 
     Public Property ID() As String
         Get
@@ -58,10 +58,10 @@ Public Class CtrlTypeButton
 
     Public Shared Property SelectedId() As String
         Get
-            Return _selectedIndex
+            Return _selectedId
         End Get
         Set(ByVal Value As String)
-            _selectedIndex = Value
+            _selectedId = Value
         End Set
     End Property
 
@@ -116,12 +116,12 @@ Public Class CtrlTypeButton
     ''' Nudges the control 2 pixels while pressed. The matching MouseUp must subtract the same
     ''' amount.
     ''' </summary>
-    Private Sub CtrlClickButton_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDown
+    Private Sub CtrlTypeButton_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDown
         Me.Top += 2
         Me.Left += 2
     End Sub
 
-    Private Sub CtrlClickButton_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseUp
+    Private Sub CtrlTypeButton_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseUp
         Me.Top -= 2
         Me.Left -= 2
         ' Raised on every mouse up, even if the press ended outside the button.
