@@ -211,10 +211,10 @@ Public Class ExpenseDetails
 #Region " Category Tab "
     Private Sub SetCategories()
         Dim i As Integer
-        Dim end0fList As Integer
-        Dim i0 As Integer = 5
-        Dim rowNb0 As Integer = 8
-        Dim i1 As Integer = i0
+        Dim endOfList As Integer
+        Dim firstLeft As Integer = 5
+        Dim buttonTop As Integer = 8
+        Dim buttonLeft As Integer = firstLeft
         Dim numCol As Integer = 3
         Dim removeControl As New ArrayList()
 
@@ -239,30 +239,30 @@ Public Class ExpenseDetails
         ' The page is clamped to the end of the view. For example, with 20 categories and a start
         ' of 18, only indices 18 and 19 are drawn.
         If (categoryStartPoint + maxCategoriesPerPage) <= myCategoryView.Count Then
-            end0fList = categoryStartPoint + maxCategoriesPerPage
+            endOfList = categoryStartPoint + maxCategoriesPerPage
         Else
-            end0fList = myCategoryView.Count
+            endOfList = myCategoryView.Count
         End If
-        For i = categoryStartPoint To end0fList - 1
+        For i = categoryStartPoint To endOfList - 1
             ' The layout is three columns, 80 px apart, and rows 55 px apart, starting at (5, 8).
             ' The Mod test uses the absolute index. That works only because every page start is a
             ' multiple of 9, and so of 3.
             If i > categoryStartPoint Then
                 If (i Mod numCol) = 0 Then
-                    rowNb0 += 55
-                    i1 = i0
+                    buttonTop += 55
+                    buttonLeft = firstLeft
                 Else
-                    i1 += 80
+                    buttonLeft += 80
                 End If
             End If
 
             ' The category name is passed as both the first and second argument.
-            Dim myButton3 As New CtrlCategoryButton(myCategoryView(i)("name").ToString, myCategoryView(i)("name").ToString, myCategoryView(i)("payee").ToString)
-            myButton3.Location = New System.Drawing.Point(i1, rowNb0)
-            myButton3.Size = New System.Drawing.Size(70, 50)
-            AddHandler myButton3.ItemClicked, AddressOf CategorySelected
+            Dim categoryButton As New CtrlCategoryButton(myCategoryView(i)("name").ToString, myCategoryView(i)("name").ToString, myCategoryView(i)("payee").ToString)
+            categoryButton.Location = New System.Drawing.Point(buttonLeft, buttonTop)
+            categoryButton.Size = New System.Drawing.Size(70, 50)
+            AddHandler categoryButton.ItemClicked, AddressOf CategorySelected
 
-            Me.panelCat.Controls.Add(myButton3)
+            Me.panelCat.Controls.Add(categoryButton)
         Next
 
         If Len(Trim(currentCategory)) > 0 Then
@@ -368,9 +368,9 @@ Public Class ExpenseDetails
 
     Private Sub SetAmountControl()
         Dim i As Integer
-        Dim rowNb As Integer = 12
+        Dim buttonLeft As Integer = 12
         Dim numCol As Integer = 4
-        Dim addRow As Integer = 3
+        Dim buttonTop As Integer = 3
         Dim valueArray As New ArrayList()
         Dim textArray As New ArrayList()
 
@@ -408,8 +408,8 @@ Public Class ExpenseDetails
         textArray.Add(Globalization.CultureInfo.CurrentCulture.NumberFormat.CurrencyDecimalSeparator)
         textArray.Add("0")
 
-        ' The keypad is 14 buttons in a four-column grid, 55 px apart from (12, 3). rowNb is the x
-        ' position and addRow is the y position. The last row holds the decimal separator and 0.
+        ' The keypad is 14 buttons in a four-column grid, 55 px apart from (12, 3). The last row
+        ' holds the decimal separator and 0.
         For i = 1 To 14
 
             If Len(valueArray(i - 1)) > 0 Then
@@ -427,7 +427,7 @@ Public Class ExpenseDetails
                     myButton.BackColor = Color.Beige
                 End If
                 myButton.LineColor = Color.Black
-                myButton.Location = New System.Drawing.Point(rowNb, addRow)
+                myButton.Location = New System.Drawing.Point(buttonLeft, buttonTop)
                 myButton.Size = New System.Drawing.Size(50, 50)
                 myButton.Invalidate()
                 AddHandler myButton.ItemClicked, AddressOf NumberPadSelected
@@ -435,10 +435,10 @@ Public Class ExpenseDetails
             End If
 
             If (i Mod numCol) = 0 Then
-                addRow += 55
-                rowNb = 12
+                buttonTop += 55
+                buttonLeft = 12
             Else
-                rowNb += 55
+                buttonLeft += 55
             End If
 
         Next
@@ -483,12 +483,12 @@ Public Class ExpenseDetails
 
     Public Sub SetDateControl()
         Dim i As Integer
-        Dim dayNb As Integer = 38
-        Dim rowStart As Integer = 1
-        Dim rowNb As Integer = 7
-        Dim colStart As Integer = 1
-        Dim colNb As Integer = 35
-        Dim colHeigth As Integer = 31
+        Dim dayTop As Integer = 38
+        Dim firstLeft As Integer = 1
+        Dim daysPerRow As Integer = 7
+        Dim dayLeft As Integer = 1
+        Dim colWidth As Integer = 35
+        Dim colHeight As Integer = 31
 
         Dim table As New DataTable("months")
 
@@ -496,14 +496,14 @@ Public Class ExpenseDetails
         table.Columns.Add("id", System.Type.GetType("System.Single"))
 
         ' Create fixed months
-        Dim rowset2 As DataRow
+        Dim monthRow As DataRow
         For i = 1 To 12
-            rowset2 = table.NewRow
+            monthRow = table.NewRow
             ' Month names follow the current culture. The id column holds the month number from 1
             ' to 12 for SelectedValue.
-            rowset2("month") = Globalization.CultureInfo.CurrentCulture.DateTimeFormat.GetMonthName(i)
-            rowset2("id") = i
-            table.Rows.Add(rowset2)
+            monthRow("month") = Globalization.CultureInfo.CurrentCulture.DateTimeFormat.GetMonthName(i)
+            monthRow("id") = i
+            table.Rows.Add(monthRow)
         Next
         ' Set month combobox
         cbMonth.DataSource = table
@@ -518,18 +518,18 @@ Public Class ExpenseDetails
         Next
 
         ' Create days
-        For i = 1 To 42
+        For i = 1 To arrDayControls.Length
             ' Day cells overlap their neighbours by 1 px, stepping 34 px across and 30 px down,
             ' seven per row.
             arrDayControls(i - 1) = New CtrlDayButton(i.ToString, "")
-            arrDayControls(i - 1).Size = New System.Drawing.Size(colNb, colHeigth)
-            arrDayControls(i - 1).Location = New System.Drawing.Point(colStart, dayNb)
+            arrDayControls(i - 1).Size = New System.Drawing.Size(colWidth, colHeight)
+            arrDayControls(i - 1).Location = New System.Drawing.Point(dayLeft, dayTop)
 
-            If (i Mod rowNb) = 0 Then
-                dayNb += colHeigth - 1
-                colStart = rowStart
+            If (i Mod daysPerRow) = 0 Then
+                dayTop += colHeight - 1
+                dayLeft = firstLeft
             Else
-                colStart += colNb - 1
+                dayLeft += colWidth - 1
             End If
             AddHandler arrDayControls(i - 1).ItemClicked, AddressOf CalendarDaySelected
             Me.TabDate.Controls.Add(arrDayControls(i - 1))
@@ -563,7 +563,7 @@ Public Class ExpenseDetails
     Public Sub SetDays()
 
         Dim startDate As Date
-        Dim endDate As Date
+        Dim firstCellDate As Date
         Dim theMonth As Integer = CType(Me.cbMonth.SelectedValue, Integer)
         Dim theYear As Integer = CInt(cbYear.Text)
 
@@ -572,13 +572,13 @@ Public Class ExpenseDetails
         ' The grid starts on the Sunday on or before the 1st, because Sunday is DayOfWeek 0. For
         ' example, 1 Dec 2005 is a Thursday (4), so the first cell is 27 Nov.
         Dim subtractTime As System.TimeSpan = New System.TimeSpan(CInt(startDate.DayOfWeek), 0, 0, 0)
-        endDate = startDate.Subtract(subtractTime)
+        firstCellDate = startDate.Subtract(subtractTime)
 
         ' 42 cells give six weeks, enough for a month that starts late in the week. Cells outside
         ' the chosen month are greyed but still selectable.
-        For x As Integer = 0 To 41
+        For x As Integer = 0 To arrDayControls.Length - 1
 
-            Dim dt As Date = endDate.AddDays(x)
+            Dim dt As Date = firstCellDate.AddDays(x)
             arrDayControls(x).Name = dt.Day.ToString
             arrDayControls(x).Value = dt
             If dt.Month = startDate.Month And dt.Year = startDate.Year Then
@@ -609,7 +609,7 @@ Public Class ExpenseDetails
     ''' itself comes from the cell's Value.
     ''' </summary>
     Public Sub CalendarDaySelected(ByVal id As String)
-        For i As Integer = 0 To 41
+        For i As Integer = 0 To arrDayControls.Length - 1
             If CInt(id) - 1 = i Then
                 If Not arrDayControls(i).Selected Then
                     arrDayControls(i).Selected = True
@@ -657,23 +657,23 @@ Public Class ExpenseDetails
         ' least two rows. The buttons are rebuilt on every visit, and the selection is restored
         ' from currentType.
         Dim types As DataTable = Utils.Category_Types
-        Dim trxButton1 As CtrlTypeButton
-        trxButton1 = New CtrlTypeButton(types.Rows(0)("value").ToString, types.Rows(0)("name").ToString, "")
-        trxButton1.Location = New System.Drawing.Point(92, 10)
-        trxButton1.Size = New System.Drawing.Size(70, 50)
-        If types.Rows(0)("value").ToString = currentType Then trxButton1.Selected = True
-        AddHandler trxButton1.ItemClicked, AddressOf TypeSelected
-
-        Me.TabInfo.Controls.Add(trxButton1)
-
         Dim trxButton0 As CtrlTypeButton
-        trxButton0 = New CtrlTypeButton(types.Rows(1)("value").ToString, types.Rows(1)("name").ToString, "")
-        trxButton0.Location = New System.Drawing.Point(166, 10)
+        trxButton0 = New CtrlTypeButton(types.Rows(0)("value").ToString, types.Rows(0)("name").ToString, "")
+        trxButton0.Location = New System.Drawing.Point(92, 10)
         trxButton0.Size = New System.Drawing.Size(70, 50)
-        If types.Rows(1)("value").ToString = currentType Then trxButton0.Selected = True
+        If types.Rows(0)("value").ToString = currentType Then trxButton0.Selected = True
         AddHandler trxButton0.ItemClicked, AddressOf TypeSelected
 
         Me.TabInfo.Controls.Add(trxButton0)
+
+        Dim trxButton1 As CtrlTypeButton
+        trxButton1 = New CtrlTypeButton(types.Rows(1)("value").ToString, types.Rows(1)("name").ToString, "")
+        trxButton1.Location = New System.Drawing.Point(166, 10)
+        trxButton1.Size = New System.Drawing.Size(70, 50)
+        If types.Rows(1)("value").ToString = currentType Then trxButton1.Selected = True
+        AddHandler trxButton1.ItemClicked, AddressOf TypeSelected
+
+        Me.TabInfo.Controls.Add(trxButton1)
 
         ' The type button's Shared selection is synced so that TypeSelected can clear the right
         ' button later.
