@@ -14,7 +14,7 @@ Partial Class MgtCategories
     'Do not modify it using the code editor.
     Friend WithEvents InputPanel As Microsoft.WindowsCE.Forms.InputPanel
     Friend WithEvents PanelTitle As System.Windows.Forms.Panel
-    Friend WithEvents lblListExpenses As System.Windows.Forms.Label
+    Friend WithEvents lblListCategories As System.Windows.Forms.Label
     Friend WithEvents DataGridTableStyle1 As System.Windows.Forms.DataGridTableStyle
     Friend WithEvents ContextMenuCategories As System.Windows.Forms.ContextMenu
     Friend WithEvents mnuRemove As System.Windows.Forms.MenuItem
@@ -41,7 +41,7 @@ Partial Class MgtCategories
         Me.MainMenu = New System.Windows.Forms.MainMenu
         Me.InputPanel = New Microsoft.WindowsCE.Forms.InputPanel
         Me.PanelTitle = New System.Windows.Forms.Panel
-        Me.lblListExpenses = New System.Windows.Forms.Label
+        Me.lblListCategories = New System.Windows.Forms.Label
         Me.lblNewCat = New System.Windows.Forms.Label
         Me.ContextMenuCategories = New System.Windows.Forms.ContextMenu
         Me.mnuEdit = New System.Windows.Forms.MenuItem
@@ -93,17 +93,17 @@ Partial Class MgtCategories
         'PanelTitle
         '
         Me.PanelTitle.BackColor = System.Drawing.Color.Maroon
-        Me.PanelTitle.Controls.Add(Me.lblListExpenses)
+        Me.PanelTitle.Controls.Add(Me.lblListCategories)
         Me.PanelTitle.Location = New System.Drawing.Point(0, 0)
         Me.PanelTitle.Size = New System.Drawing.Size(240, 20)
         '
-        'lblListExpenses
+        'lblListCategories
         '
-        Me.lblListExpenses.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold)
-        Me.lblListExpenses.ForeColor = System.Drawing.Color.White
-        Me.lblListExpenses.Location = New System.Drawing.Point(0, 3)
-        Me.lblListExpenses.Size = New System.Drawing.Size(224, 16)
-        Me.lblListExpenses.Text = "Maintain Categories"
+        Me.lblListCategories.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold)
+        Me.lblListCategories.ForeColor = System.Drawing.Color.White
+        Me.lblListCategories.Location = New System.Drawing.Point(0, 3)
+        Me.lblListCategories.Size = New System.Drawing.Size(224, 16)
+        Me.lblListCategories.Text = "Maintain Categories"
         '
         'lblNewCat
         '

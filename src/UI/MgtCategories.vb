@@ -42,7 +42,7 @@ Public Class MgtCategories
 
     Private Sub InitializeLanguage()
         Me.Text = Tools.Resources.ResourceString("Maintenance")
-        lblListExpenses.Text = Tools.Resources.ResourceString("MaintainCategories")
+        lblListCategories.Text = Tools.Resources.ResourceString("MaintainCategories")
         cmdAdd.Text = Tools.Resources.ResourceString("Save")
         lblNewCat.Text = Tools.Resources.ResourceString("CategoryName")
         lblLinkPayee.Text = Tools.Resources.ResourceString("LinkToPayee")
@@ -234,7 +234,7 @@ Public Class MgtCategories
 
     Private Sub pbSelectPayee_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pbSelectPayee.MouseUp
 
-        Dim dlgMgtCategories As MgtPayees
+        Dim dlgMgtPayees As MgtPayees
 
         'Move picturebox via a vibrate effect
 
@@ -245,18 +245,18 @@ Public Class MgtCategories
 
         Try
 
-            dlgMgtCategories = New MgtPayees
-            dlgMgtCategories.ScreenMode = MgtPayees.Mode.SelectPayee
+            dlgMgtPayees = New MgtPayees
+            dlgMgtPayees.ScreenMode = MgtPayees.Mode.SelectPayee
 
             ' Only a Yes result copies the chosen payee; any other result leaves the field
             ' unchanged.
-            If dlgMgtCategories.ShowDialog() = Windows.Forms.DialogResult.Yes Then
+            If dlgMgtPayees.ShowDialog() = Windows.Forms.DialogResult.Yes Then
 
-                txtPayee.Text() = dlgMgtCategories.SelectedPayee
+                txtPayee.Text() = dlgMgtPayees.SelectedPayee
 
             End If
 
-            dlgMgtCategories.Dispose()
+            dlgMgtPayees.Dispose()
 
         Catch ex As System.ObjectDisposedException
 
