@@ -56,15 +56,15 @@ Namespace Tools
         End Property
 
         ''' <summary>
-        ''' folderName receives the full file path, not a folder, and is set even when creation
-        ''' fails. For March 2005 it ends in \data\200503.xml. The data folder is not created here,
+        ''' filePath receives the month file's path, and is set even when creation fails. For
+        ''' March 2005 it ends in \data\200503.xml. The data folder is not created here,
         ''' so a missing folder makes this return False.
         ''' </summary>
-        Public Shared Function DatabaseExistOrCreate(ByVal currentDate As DateTime, ByRef folderName As String) As Boolean
+        Public Shared Function DatabaseExistOrCreate(ByVal currentDate As DateTime, ByRef filePath As String) As Boolean
             Try
                 Dim path As String = Quabetor.Tools.Utils.MyDocumentsPath & "\" & ApplicationFolderName
                 path = path & "\data\" & currentDate.ToString("yyyyMM") & ".xml"
-                folderName = path
+                filePath = path
                 If File.Exists(path) Then
                     Return True
                 Else

@@ -160,14 +160,12 @@ Namespace Tools
         ''' </summary>
         Public Shared Function CreateDateStringFromSystemDate(ByVal strDate As String) As String
             Dim iYear, iMonth, iDay As Integer
-            iYear = CType(Mid(strDate.ToString(), 1, 4), Integer)
-            iMonth = CType(Mid(strDate.ToString(), 5, 2), Integer)
-            iDay = CType(Mid(strDate.ToString(), 7, 2), Integer)
+            iYear = CType(Mid(strDate, 1, 4), Integer)
+            iMonth = CType(Mid(strDate, 5, 2), Integer)
+            iDay = CType(Mid(strDate, 7, 2), Integer)
             Dim oDate As Date = New Date(iYear, iMonth, iDay)
-            Dim dateInspected As Date
-            dateInspected = oDate
 
-            Return dateInspected.ToString("MM-dd")
+            Return oDate.ToString("MM-dd")
         End Function
 
         Public Shared Function AssemblyVersion() As String

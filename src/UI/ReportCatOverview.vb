@@ -75,18 +75,18 @@ Public Class ReportCatOverview
     ' Sets all the dropdown values
     Private Sub SetDropdownValues()
         ' Set the databases
-        Dim databases As ArrayList
-        Dim databases2 As ArrayList
-        databases = Database.GetAllDatabases()
-        databases2 = Database.GetAllDatabases()
+        Dim fromDatabases As ArrayList
+        Dim toDatabases As ArrayList
+        fromDatabases = Database.GetAllDatabases()
+        toDatabases = Database.GetAllDatabases()
         ' Each combo gets its own list so the two do not share one binding position, which would
         ' make picking a month in one move the other.
         ' Binding selects the first month and its handler stores it, so the months the caller
         ' set are kept aside and selected afterwards.
         Dim chosenFrom As String = _fromMonth
         Dim chosenTo As String = _toMonth
-        Me.cbFromMonth.DataSource = databases
-        Me.cbToMonth.DataSource = databases2
+        Me.cbFromMonth.DataSource = fromDatabases
+        Me.cbToMonth.DataSource = toDatabases
         Me.cbFromMonth.SelectedItem = chosenFrom
         Me.cbToMonth.SelectedItem = chosenTo
 
@@ -138,7 +138,6 @@ Public Class ReportCatOverview
 
                 ' Create the expense datastore
                 If _expenses Is Nothing Then
-                    _expenses = New DataTable
                     ' Clone copies only the columns, which ImportRow needs before rows can be
                     ' copied in. It runs once, on the first month.
                     _expenses = view.Table.Clone
