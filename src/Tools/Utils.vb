@@ -60,19 +60,19 @@ Namespace Tools
                 objTable.Columns.Add("name", System.Type.GetType("System.String"))
                 objTable.Columns.Add("value", System.Type.GetType("System.String"))
 
-                Dim objRow As DataRow
-                Dim objRow2 As DataRow
+                Dim objRowPrivate As DataRow
+                Dim objRowBusiness As DataRow
 
-                objRow = objTable.NewRow
-                objRow("name") = Resources.ResourceString("Private")
-                objRow("value") = 0
+                objRowPrivate = objTable.NewRow
+                objRowPrivate("name") = Resources.ResourceString("Private")
+                objRowPrivate("value") = 0
 
-                objRow2 = objTable.NewRow
-                objRow2("name") = Resources.ResourceString("Business")
-                objRow2("value") = 1
+                objRowBusiness = objTable.NewRow
+                objRowBusiness("name") = Resources.ResourceString("Business")
+                objRowBusiness("value") = 1
 
-                objTable.Rows.Add(objRow)
-                objTable.Rows.Add(objRow2)
+                objTable.Rows.Add(objRowPrivate)
+                objTable.Rows.Add(objRowBusiness)
 
                 Return objTable
             End Get
