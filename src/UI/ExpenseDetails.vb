@@ -373,6 +373,7 @@ Public Class ExpenseDetails
         Dim buttonTop As Integer = 3
         Dim valueArray As New ArrayList()
         Dim textArray As New ArrayList()
+        Dim separator As String = Globalization.CultureInfo.CurrentCulture.NumberFormat.CurrencyDecimalSeparator
 
         lblCurr.Text = Resources.CurrencySymbol
 
@@ -390,7 +391,7 @@ Public Class ExpenseDetails
         valueArray.Add("Next")
         ' The separator comes from the current culture, so the key sent matches the local decimal
         ' mark.
-        valueArray.Add(Globalization.CultureInfo.CurrentCulture.NumberFormat.CurrencyDecimalSeparator)
+        valueArray.Add(separator)
         valueArray.Add("0")
 
         textArray.Add("7")
@@ -405,7 +406,7 @@ Public Class ExpenseDetails
         textArray.Add("2")
         textArray.Add("3")
         textArray.Add("Next")
-        textArray.Add(Globalization.CultureInfo.CurrentCulture.NumberFormat.CurrencyDecimalSeparator)
+        textArray.Add(separator)
         textArray.Add("0")
 
         ' The keypad is 14 buttons in a four-column grid, 55 px apart from (12, 3). The last row
@@ -421,7 +422,7 @@ Public Class ExpenseDetails
                     myButton.BackColor = Color.Red
                 ElseIf textArray(i - 1).ToString = "Undo" Then
                     myButton.BackColor = Color.Orange
-                ElseIf textArray(i - 1).ToString = Globalization.CultureInfo.CurrentCulture.NumberFormat.CurrencyDecimalSeparator Then
+                ElseIf textArray(i - 1).ToString = separator Then
                     myButton.BackColor = Color.Tan
                 Else
                     myButton.BackColor = Color.Beige
